@@ -1,0 +1,53 @@
+Imports Chilkat
+
+Public Class SearchEngine
+    Public Function getgooglelink(ByVal startind As Integer, ByVal endind As Integer, ByVal searchkey As String) As StringArray
+        Dim b As New Chilkat.StringArray
+        Dim i As Integer
+        searchkey = searchkey.Replace(" ", "+")
+        Dim url As String = "http://www.google.com/search?q=[car]&num=100&hl=en&lr=&ie=UTF-8&oe=UTF-8&as_qdr=all&start=[start]&sa=N"
+        ' endind is exclusive: 0 to 300 gives start=0,100,200. If endind is not above startind,
+        ' the list is empty.
+        For i = startind To endind - 1 Step 100
+            Dim link As String = url.Replace("[car]", searchkey)
+            link = link.Replace("[start]", i)
+            b.Append(link)
+        Next
+
+        Return b
+
+    End Function
+    Public Function getlink(ByVal enginenames As Chilkat.StringArray, ByVal searchkey As String) As StringArray
+        Dim b As New Chilkat.StringArray
+        Dim i, j, total, step_ As Integer
+        searchkey = searchkey.Replace(" ", "+")
+        Dim xdoc As New Chilkat.Xml
+
+        xdoc.LoadXmlFile(Application.StartupPath & "\Engine.xml")
+        xdoc.FirstChild2()
+        total = enginenames.Count - 1
+        For i = 0 To total
+            Dim name1 As String = enginenames.GetString(i)
+            ' Each entry must read "name,start,end". Fewer fields make the indexing throw.
+            Dim name As String = name1.Split(",")(0)
+            Dim start As Integer = name1.Split(",")(1)
+            Dim end_ As Integer = name1.Split(",")(2)
+            Dim rec As Chilkat.Xml = xdoc.FindNextRecord("name", name)
+            Dim url As String = rec.GetChildContent("url")
+            step_ = rec.GetChildContent("step")
+            For j = start To end_ - 1 Step step_
+                Dim link As String = url.Replace("[car]", searchkey)
+                ' The [start] placeholder is one-based, so j=0 yields start=1.
+                link = link.Replace("[start]", j + 1)
+                ' CInt rounds halves to even, so j=0,10,20 give [ind] 1,2,3, and j=15 also gives
+                ' 3.
+                link = link.Replace("[ind]", CInt(j / 10) + 1)
+                b.Append(link)
+
+            Next
+        Next
+        Return b
+
+    End Function
+
+End Class
