@@ -4,7 +4,7 @@ Public Class SearchEngine
     Public Function getgooglelink(ByVal startind As Integer, ByVal endind As Integer, ByVal searchkey As String) As StringArray
         Dim b As New Chilkat.StringArray
         Dim i As Integer
-        searchkey = searchkey.Replace(" ", "+")
+        searchkey = Net.WebUtility.UrlEncode(searchkey)
         Dim url As String = "http://www.google.com/search?q=[car]&num=100&hl=en&lr=&ie=UTF-8&oe=UTF-8&as_qdr=all&start=[start]&sa=N"
         ' endind is exclusive: 0 to 300 gives start=0,100,200. If endind is not above startind,
         ' the list is empty.
@@ -20,7 +20,7 @@ Public Class SearchEngine
     Public Function getlink(ByVal enginenames As Chilkat.StringArray, ByVal searchkey As String) As StringArray
         Dim b As New Chilkat.StringArray
         Dim i, j, total, step_ As Integer
-        searchkey = searchkey.Replace(" ", "+")
+        searchkey = Net.WebUtility.UrlEncode(searchkey)
         Dim xdoc As New Chilkat.Xml
 
         xdoc.LoadXmlFile(Application.StartupPath & "\Engine.xml")
@@ -33,6 +33,7 @@ Public Class SearchEngine
             Dim start As Integer = name1.Split(",")(1)
             Dim end_ As Integer = name1.Split(",")(2)
             Dim rec As Chilkat.Xml = xdoc.FindNextRecord("name", name)
+            If rec Is Nothing Then Continue For
             Dim url As String = rec.GetChildContent("url")
             step_ = rec.GetChildContent("step")
             For j = start To end_ - 1 Step step_
