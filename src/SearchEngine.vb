@@ -19,14 +19,13 @@ Public Class SearchEngine
     End Function
     Public Function getlink(ByVal enginenames As Chilkat.StringArray, ByVal searchkey As String) As StringArray
         Dim b As New Chilkat.StringArray
-        Dim i, j, total, step_ As Integer
+        Dim i, j, step_ As Integer
         searchkey = Net.WebUtility.UrlEncode(searchkey)
         Dim xdoc As New Chilkat.Xml
 
         xdoc.LoadXmlFile(Application.StartupPath & "\Engine.xml")
         xdoc.FirstChild2()
-        total = enginenames.Count - 1
-        For i = 0 To total
+        For i = 0 To enginenames.Count - 1
             Dim name1 As String = enginenames.GetString(i)
             ' Each entry must read "name,start,end". Fewer fields make the indexing throw.
             Dim name As String = name1.Split(",")(0)
