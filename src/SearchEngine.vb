@@ -2,7 +2,7 @@ Imports Chilkat
 
 Public Class SearchEngine
     Public Function getgooglelink(ByVal startind As Integer, ByVal endind As Integer, ByVal searchkey As String) As StringArray
-        Dim b As New Chilkat.StringArray
+        Dim links As New Chilkat.StringArray
         Dim i As Integer
         searchkey = Net.WebUtility.UrlEncode(searchkey)
         Dim url As String = "http://www.google.com/search?q=[car]&num=100&hl=en&lr=&ie=UTF-8&oe=UTF-8&as_qdr=all&start=[start]&sa=N"
@@ -11,14 +11,14 @@ Public Class SearchEngine
         For i = startind To endind - 1 Step 100
             Dim link As String = url.Replace("[car]", searchkey)
             link = link.Replace("[start]", i)
-            b.Append(link)
+            links.Append(link)
         Next
 
-        Return b
+        Return links
 
     End Function
     Public Function getlink(ByVal enginenames As Chilkat.StringArray, ByVal searchkey As String) As StringArray
-        Dim b As New Chilkat.StringArray
+        Dim links As New Chilkat.StringArray
         Dim i, j, step_ As Integer
         searchkey = Net.WebUtility.UrlEncode(searchkey)
         Dim xdoc As New Chilkat.Xml
@@ -42,11 +42,11 @@ Public Class SearchEngine
                 ' CInt rounds halves to even, so j=0,10,20 give [ind] 1,2,3, and j=15 also gives
                 ' 3.
                 link = link.Replace("[ind]", CInt(j / 10) + 1)
-                b.Append(link)
+                links.Append(link)
 
             Next
         Next
-        Return b
+        Return links
 
     End Function
 
