@@ -26,11 +26,11 @@ Public Class SearchEngine
         xdoc.LoadXmlFile(Application.StartupPath & "\Engine.xml")
         xdoc.FirstChild2()
         For i = 0 To enginenames.Count - 1
-            Dim name1 As String = enginenames.GetString(i)
+            Dim entry As String = enginenames.GetString(i)
             ' Each entry must read "name,start,end". Fewer fields make the indexing throw.
-            Dim name As String = name1.Split(",")(0)
-            Dim start As Integer = name1.Split(",")(1)
-            Dim end_ As Integer = name1.Split(",")(2)
+            Dim name As String = entry.Split(",")(0)
+            Dim start As Integer = entry.Split(",")(1)
+            Dim end_ As Integer = entry.Split(",")(2)
             Dim rec As Chilkat.Xml = xdoc.FindNextRecord("name", name)
             If rec Is Nothing Then Continue For
             Dim url As String = rec.GetChildContent("url")
